@@ -83,4 +83,47 @@ Public Class FormTests
         Assert.True(form.cmdOPEN.Enabled)
         Assert.Equal(1, form.OPOSPOSPrinter1.CtlState)
     End Sub
+
+    <Fact>
+    Public Sub CheckHealthLogsOutputCompleteEventsAndPrintsTheTransactionInOrder()
+        OpenDevice("Health Demo")
+        form.cmdCheckHealth.PerformClick()
+        Dim events() As String = Logged(form.List1).Where(Function(row) row.StartsWith("OPCEv")).ToArray()
+        Assert.Equal(Enumerable.Range(1, 20).Select(Function(id) "OPCEv--> " & id), events)
+        Dim markers() As String = Paper("Health Demo").Split(vbCrLf.ToCharArray()).Where(Function(row) row.StartsWith("[")).ToArray()
+        Assert.Equal({"[check health external]", "[barcode 108 111111]", "[rotate 258]", "[barcode 108 222222]", "[rotate 259]", "[barcode 108 333333]", "[rotate 1]",
+                      "[barcode 108 444444]", "[rotate 257]", "[barcode 108 555555]", "[rotate 258]", "[barcode 108 666666]", "[rotate 1]"}, markers)
+        Assert.Equal(2, form.OPOSPOSPrinter1.CtlState)
+    End Sub
+
+    <Fact>
+    Public Sub SetBitmapThenPrintBitmapPrintsTheBitmapTwiceAndLogsIdle()
+        OpenDevice("Bitmap Demo")
+        form.cmdSetBMP.PerformClick()
+        Assert.Contains("SUEv -->  1001", Logged(form.List1))
+        Assert.Contains("SetBitmap(1,tt):  0", Logged(form.List2))
+        form.cmdPrintBMP.PerformClick()
+        Assert.Equal(2, Regex.Matches(Paper("Bitmap Demo"), Regex.Escape("[bitmap tt.bmp 64x32]")).Count)
+    End Sub
+
+    <Fact>
+    Public Sub PrtMemoryBmpPrintsTheBytesOfSsBmp()
+        OpenDevice("Memory Demo")
+        form.cmdPrtMemoryBitmap.PerformClick()
+        Assert.Equal("PrintMemoryBitmap" & vbLf & "[bitmap memory 32x16]" & vbCrLf, Paper("Memory Demo"))
+    End Sub
+
+    <Fact>
+    Public Sub AsyncRequestThatFailsRaisesErrorEventAndReturnsToIdle()
+        OpenDevice("Fault Demo")
+        Directory.CreateDirectory("Fault Demo.prn")
+        Try
+            form.cmdCheckHealth.PerformClick()
+        Finally
+            Directory.Delete("Fault Demo.prn")
+        End Try
+        Assert.Contains("ob.CheckHealth(Ex) 111", Logged(form.List2))
+        Assert.Contains("Error--> 111 0 1 12", Logged(form.List1))
+        Assert.Equal(2, form.OPOSPOSPrinter1.CtlState)
+    End Sub
 End Class
