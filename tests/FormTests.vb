@@ -126,4 +126,42 @@ Public Class FormTests
         Assert.Contains("Error--> 111 0 1 12", Logged(form.List1))
         Assert.Equal(2, form.OPOSPOSPrinter1.CtlState)
     End Sub
+
+    <Fact>
+    Public Sub FontPrintSendsStyledLinesAndTheBytes80hToFFh()
+        OpenDevice("Font Demo")
+        form.cmdFontPrint.PerformClick()
+        Dim high As String = New String(Enumerable.Range(128, 128).Select(Function(code) ChrW(code)).ToArray())
+        Dim esc As String = ChrW(27)
+        Assert.Contains(esc & "|cA" & esc & "|2fT" & esc & "|bC4. This is Bold Font B." & esc & "|N" & vbCrLf, Paper("Font Demo"))
+        Assert.EndsWith(high & vbCrLf & vbCrLf, Paper("Font Demo"))
+    End Sub
+
+    <Fact>
+    Public Sub BarCodePrintsSixBarcodesInOrder()
+        OpenDevice("Barcode Demo")
+        form.cmdBarCode.PerformClick()
+        Dim markers() As String = Paper("Barcode Demo").Split(vbCrLf.ToCharArray()).Where(Function(row) row.StartsWith("[")).ToArray()
+        Assert.Equal({"[barcode 108 012345000027]", "[barcode 110 930810020032020004]", "[barcode 110 {A930810020032020004]",
+                      "[barcode 104 1210103003535]", "[barcode 104 1210000100009]", "[barcode 204 1234567890]"}, markers)
+    End Sub
+
+    <Fact>
+    Public Sub CutPaperCutsNinetyPercentAndLogsFlagWhenIdle()
+        OpenDevice("Cut Demo")
+        form.cmdCutPaper.PerformClick()
+        Assert.Equal("[cut 90%]" & vbCrLf, Paper("Cut Demo"))
+        Assert.Contains(Logged(form.List2), Function(row) row.StartsWith("flag="))
+    End Sub
+
+    <Fact>
+    Public Sub DirectIOShowsTheChosenCommandInHexAndSendsIt()
+        OpenDevice("Direct Demo")
+        form.cmdDirectIO.PerformClick()
+        Assert.False(File.Exists("Direct Demo.prn"))
+        form.ComboDirectIO.SelectedIndex = 1
+        Assert.Equal("1B 63 35 0 ", form.txtDirectIO.Text)
+        form.cmdDirectIO.PerformClick()
+        Assert.Equal("[direct io 1B 63 35 00]" & vbCrLf, Paper("Direct Demo"))
+    End Sub
 End Class
