@@ -164,4 +164,20 @@ Public Class FormTests
         form.cmdDirectIO.PerformClick()
         Assert.Equal("[direct io 1B 63 35 00]" & vbCrLf, Paper("Direct Demo"))
     End Sub
+
+    <Fact>
+    Public Sub RetrieveStatisticsSavesDemoXmlAndShowsIt()
+        OpenDevice("Statistics Demo")
+        form.textReceipt.Text = "Total 12.50"
+        form.cmdPrintData.PerformClick()
+        form.cmdRetrieveSt.PerformClick()
+        Dim saved As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(demo.Form1).Assembly.Location), "demo.xml"))
+        Dim statistics As XElement = XElement.Parse(saved)
+        Assert.Equal(form.txtRetrieveSt.Text.Split(","c), statistics.Elements().Select(Function(element) element.Name.LocalName))
+        Assert.Equal("11", statistics.Element("ReceiptCharacterPrintedCount").Value)
+        Assert.Equal("1", statistics.Element("ReceiptLinePrintedCount").Value)
+        Dim browser As demo.RetrieveStBrowser = Application.OpenForms.OfType(Of demo.RetrieveStBrowser)().Single()
+        Assert.Equal(saved, browser.txtStatistics.Text)
+        browser.Close()
+    End Sub
 End Class
