@@ -49,6 +49,14 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub ProgramStartsAndKeepsRunning()
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", "demo.exe") With {.UseShellExecute = False})
+        Dim exited As Boolean = program.WaitForExit(3000)
+        If Not exited Then program.Kill()
+        Assert.False(exited)
+    End Sub
+
+    <Fact>
     Public Sub OpenClaimsAndEnablesThePrintButtons()
         OpenDevice("Open Demo")
         Assert.Equal({"ST-->  1", "ST-->  2", "ST-->  2", "ST-->  2"}, Logged(form.List1))
@@ -81,6 +89,9 @@ Public Class FormTests
         Assert.Contains("Close()= 0", Logged(form.List2))
         Assert.False(form.cmdPrintData.Enabled Or form.cmdCLOSE.Enabled)
         Assert.True(form.cmdOPEN.Enabled)
+        Assert.Equal(1, form.OPOSPOSPrinter1.CtlState)
+        form.cmdOPEN.PerformClick()
+        form.Close()
         Assert.Equal(1, form.OPOSPOSPrinter1.CtlState)
     End Sub
 
