@@ -32,6 +32,13 @@ Public Class FormTests
         Return File.ReadAllText(name & ".prn", System.Text.Encoding.GetEncoding(28591))
     End Function
 
+    ''' <summary>
+    ''' The marker lines on the paper, in order.
+    ''' </summary>
+    Private Function Markers(ByVal name As String) As String()
+        Return Paper(name).Split(vbCrLf.ToCharArray()).Where(Function(row) row.StartsWith("[")).ToArray()
+    End Function
+
     Private Function Logged(ByVal list As ListBox) As String()
         Return list.Items.Cast(Of String)().ToArray()
     End Function
@@ -101,9 +108,8 @@ Public Class FormTests
         form.cmdCheckHealth.PerformClick()
         Dim events() As String = Logged(form.List1).Where(Function(row) row.StartsWith("OPCEv")).ToArray()
         Assert.Equal(Enumerable.Range(1, 20).Select(Function(id) "OPCEv--> " & id), events)
-        Dim markers() As String = Paper("Health Demo").Split(vbCrLf.ToCharArray()).Where(Function(row) row.StartsWith("[")).ToArray()
         Assert.Equal({"[check health external]", "[barcode 108 111111]", "[rotate 258]", "[barcode 108 222222]", "[rotate 259]", "[barcode 108 333333]", "[rotate 1]",
-                      "[barcode 108 444444]", "[rotate 257]", "[barcode 108 555555]", "[rotate 258]", "[barcode 108 666666]", "[rotate 1]"}, markers)
+                      "[barcode 108 444444]", "[rotate 257]", "[barcode 108 555555]", "[rotate 258]", "[barcode 108 666666]", "[rotate 1]"}, Markers("Health Demo"))
         Assert.Equal(2, form.OPOSPOSPrinter1.CtlState)
     End Sub
 
@@ -152,9 +158,8 @@ Public Class FormTests
     Public Sub BarCodePrintsSixBarcodesInOrder()
         OpenDevice("Barcode Demo")
         form.cmdBarCode.PerformClick()
-        Dim markers() As String = Paper("Barcode Demo").Split(vbCrLf.ToCharArray()).Where(Function(row) row.StartsWith("[")).ToArray()
         Assert.Equal({"[barcode 108 012345000027]", "[barcode 110 930810020032020004]", "[barcode 110 {A930810020032020004]",
-                      "[barcode 104 1210103003535]", "[barcode 104 1210000100009]", "[barcode 204 1234567890]"}, markers)
+                      "[barcode 104 1210103003535]", "[barcode 104 1210000100009]", "[barcode 204 1234567890]"}, Markers("Barcode Demo"))
     End Sub
 
     <Fact>
