@@ -38,27 +38,27 @@ Friend Class Form1
 
             Case 0
                 ' Initial Printer
-                IO_cmd = Chr(27) & Chr(Asc("@"))
+                IO_cmd = Chr(27) & "@"
 
             Case 1
                 ' Enable panel button of POSPrinter 
-                IO_cmd = Chr(27) & Chr(Asc("c")) & Chr(Asc("5")) & Chr(0)
+                IO_cmd = Chr(27) & "c5" & Chr(0)
 
             Case 2
                 ' Disable panel button of POSPrinter 
-                IO_cmd = Chr(27) & Chr(Asc("c")) & Chr(Asc("5")) & Chr(1)
+                IO_cmd = Chr(27) & "c5" & Chr(1)
 
 
             Case 3
                 ' Kick Drawer 1
-                IO_cmd = Chr(27) & Chr(Asc("p")) & Chr(0) & Chr(Asc("d")) & Chr(Asc("d"))
+                IO_cmd = Chr(27) & "p" & Chr(0) & "dd"
 
             Case 4
                 ' Turns ON upside-down printing
-                IO_cmd = Chr(27) & Chr(Asc("{")) & Chr(Asc(Chr(&H1F)))
+                IO_cmd = Chr(27) & "{" & Chr(&H1F)
             Case 5
                 ' Turns OFF upside-down printing
-                IO_cmd = Chr(27) & Chr(Asc("{")) & Chr(Asc(Chr(&H0)))
+                IO_cmd = Chr(27) & "{" & Chr(&H0)
             Case 6
                 ' Print NV bit image 1
                 IO_cmd = Chr(&H1C) & Chr(&H70) & Chr(&H1) & Chr(&H0)
