@@ -261,7 +261,7 @@ Friend Class Form1
         ' Each line opens with its own style sequences and ends with ESC "|N" before the break.
         ' The next line starts fresh and applies only its own sequences.
         prnStr = esc.Value & "|cA" & esc.Value & "|2fT"
-        prnStr = prnStr & "" & "3. This is Font B."
+        prnStr = prnStr & "3. This is Font B."
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
 
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
@@ -269,7 +269,7 @@ Friend Class Form1
 
         prnStr = esc.Value & "|cA" & esc.Value & "|2fT"
         prnStr = prnStr & esc.Value & "|bC"
-        prnStr = prnStr & "" & "4. This is Bold Font B."
+        prnStr = prnStr & "4. This is Bold Font B."
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
 
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
@@ -277,7 +277,7 @@ Friend Class Form1
 
         prnStr = esc.Value & "|cA" & esc.Value & "|2fT"
         prnStr = prnStr & esc.Value & "|2C"
-        prnStr = prnStr & "" & "5. This is Wide Font B."
+        prnStr = prnStr & "5. This is Wide Font B."
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
 
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
@@ -285,27 +285,27 @@ Friend Class Form1
 
         prnStr = esc.Value & "|cA" & esc.Value & "|bC"
         prnStr = prnStr & esc.Value & "|2C" & esc.Value & "|2fT"
-        prnStr = prnStr & "" & "6. Bold Wide Font B."
+        prnStr = prnStr & "6. Bold Wide Font B."
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
 
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
         System.Windows.Forms.Application.DoEvents()
 
         prnStr = esc.Value & "|cA"
-        prnStr = prnStr & "" & "7. This is Font A."
+        prnStr = prnStr & "7. This is Font A."
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
 
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
         System.Windows.Forms.Application.DoEvents()
 
         prnStr = esc.Value & "|cA" & esc.Value & "|0fT" & esc.Value & "|bC"
-        prnStr = prnStr & "" & "8. This is Bold Font A."
+        prnStr = prnStr & "8. This is Bold Font A."
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
         System.Windows.Forms.Application.DoEvents()
 
         prnStr = esc.Value & "|cA" & esc.Value & "|2C"
-        prnStr = prnStr & "" & "9. Wide Font A"
+        prnStr = prnStr & "9. Wide Font A"
         prnStr = prnStr & esc.Value & "|N" & vbCrLf
         AddList2("ob.PrintNormal()= " & Str(ob.PrintNormal(2, prnStr)))
         System.Windows.Forms.Application.DoEvents()
@@ -387,7 +387,7 @@ Friend Class Form1
                 ' This uses ob, not the With target, so it relies on cmdOPEN having set ob. The
                 ' button is enabled only after a successful open.
                 AddList2("ob.PrintNormal()= " & Str( _
-                                 ob.PrintNormal(2, vbCrLf & "" & Chr(27) & "|cA" + barCode + vbCrLf)))
+                                 ob.PrintNormal(2, vbCrLf & Chr(27) & "|cA" + barCode + vbCrLf)))
             End If
         End With
 
@@ -455,14 +455,14 @@ Friend Class Form1
     ''' </summary>
     Private Sub AddList1(ByVal ss As String)
         System.Windows.Forms.Application.DoEvents()
-        VB6.SetItemString(List1, idx1, (ss))
+        VB6.SetItemString(List1, idx1, ss)
         idx1 = idx1 + 1
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
     Private Sub AddList2(ByVal ss As String)
         System.Windows.Forms.Application.DoEvents()
-        VB6.SetItemString(List2, idx2, (ss))
+        VB6.SetItemString(List2, idx2, ss)
         idx2 = idx2 + 1
         System.Windows.Forms.Application.DoEvents()
     End Sub
