@@ -249,12 +249,11 @@ Friend Class Form1
     End Sub
     Private Sub cmdFontPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFontPrint.Click
         Dim esc As New VB6.FixedLengthString(1)
-        Dim today, prnStr As String
+        Dim prnStr As String
         Dim i As Short
 
         ob = OPOSPOSPrinter1
         esc.Value = Chr(27)
-        today = "" & VB6.Format(Now, "mmmm dd, yyyy  AM/PM h:mm")
 
         AddList2("async: " & Str(ob.AsyncMode))
 
@@ -354,13 +353,12 @@ Friend Class Form1
     End Sub
 
     Private Sub cmdBarCode_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdBarCode.Click
-        Dim barCode, rclw As Object
+        Dim barCode As Object
         Dim barText As String
         With OPOSPOSPrinter1
             ' Without the capability, nothing is printed or logged.
             If .CapRecBarCode Then
                 barCode = "012345000027"
-                rclw = "1234567"
                 barText = ""
 
                 AddList2("ob.PrintNormal()= " & Str(.PrintNormal(2, barText)))
