@@ -467,11 +467,11 @@ Friend Class Form1
 
     Private Sub cmdRetrieveSt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRetrieveSt.Click
         Dim pStatistics As String
-        Dim errDsp, fname, NowField As String
+        Dim errDsp, fname, foundFile As String
         System.Windows.Forms.Application.DoEvents()
         pStatistics = txtRetrieveSt.Text
         errDsp = ""
-        NowField = ""
+        foundFile = ""
         With OPOSPOSPrinter1
             ' The statistics are saved from pStatistics after this call, so the result is expected
             ' back in the same variable. Failure is judged by ResultCode, not by a return value.
@@ -487,8 +487,8 @@ Friend Class Form1
 
         fname = My.Application.Info.DirectoryPath & "\demo.xml"
         ' Dir returns an empty string when no file matches.
-        NowField = Dir(fname)   ' Check for file.
-        If NowField <> "" Then  ' File exists.
+        foundFile = Dir(fname)   ' Check for file.
+        If foundFile <> "" Then  ' File exists.
             Kill(fname)
         End If
 
@@ -532,8 +532,8 @@ Friend Class Form1
     Private Sub cmdPrtMemoryBitmap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrtMemoryBitmap.Click
         Dim ss() As Byte
         Dim i As Integer
-        Dim nowDirectory As String
-        Dim nowField As String
+        Dim bitmapPath As String
+        Dim foundFile As String
         Dim imageData As String
         ob = OPOSPOSPrinter1
 
@@ -542,12 +542,12 @@ Friend Class Form1
             System.Windows.Forms.Application.DoEvents()
         End While
 
-        nowDirectory = My.Application.Info.DirectoryPath & "\ss.bmp"
+        bitmapPath = My.Application.Info.DirectoryPath & "\ss.bmp"
 
-        nowField = Dir(nowDirectory)   ' Check for file.
+        foundFile = Dir(bitmapPath)   ' Check for file.
         ' When ss.bmp is missing, nothing is printed and nothing is logged.
-        If nowField <> "" Then  ' File exists.
-            ss = My.Computer.FileSystem.ReadAllBytes(nowDirectory)
+        If foundFile <> "" Then  ' File exists.
+            ss = My.Computer.FileSystem.ReadAllBytes(bitmapPath)
             imageData = ""
             For i = 0 To ss.Length - 1
                 ' Each byte becomes exactly three decimal digits, padded by "000". For example,
